@@ -12,7 +12,6 @@ Public Class FrmMainTests
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Folder)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
     End Sub
 
     Public Sub New()

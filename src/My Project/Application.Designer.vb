@@ -1,6 +1,7 @@
 Namespace My
 
-    'Visual Basic アプリケーション フレームワークの設定です。frmMain が閉じるとアプリケーションが終了します。
+    ' The Visual Basic application framework: frmMain is the main form, and closing it ends the
+    ' program.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _

@@ -1,6 +1,6 @@
 Namespace My.Resources
 
-    'パトライトのアイコン (src/Resources/*.ico) を Resources.resx から読み込みます。
+    ' The patlite icons, file references in Resources.resx to src/Resources/*.ico.
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
     Friend Module Resources
 

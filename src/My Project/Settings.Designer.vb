@@ -1,6 +1,6 @@
 Namespace My
 
-    'ユーザー設定です。My.Settings.Save() で保存され、次回の起動時に読み込まれます。
+    ' The user's settings: My.Settings.Save() writes them, and the next start reads them back.
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()> _
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
