@@ -187,6 +187,7 @@ Partial Class frmMain
         'nudMonitoringInterval
         '
         Me.nudMonitoringInterval.Location = New System.Drawing.Point(88, 76)
+        Me.nudMonitoringInterval.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.nudMonitoringInterval.Name = "nudMonitoringInterval"
         Me.nudMonitoringInterval.Size = New System.Drawing.Size(49, 19)
         Me.nudMonitoringInterval.TabIndex = 3

@@ -11,7 +11,7 @@ Public Class frmMain
             rbtIconLightDisable.Checked = True
         End If
         txtTargetFile.Text = My.Settings.TargetFile
-        nudMonitoringInterval.Value = My.Settings.MonitoringInterval
+        nudMonitoringInterval.Value = Math.Max(My.Settings.MonitoringInterval, nudMonitoringInterval.Minimum)
 
         NotifyIcon1.Icon = Me.Icon
         currentTasktrayIconIndex = 0
@@ -29,8 +29,9 @@ Public Class frmMain
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ofdSelectFile.ShowDialog()
-        txtTargetFile.Text = ofdSelectFile.FileName
+        If ofdSelectFile.ShowDialog() = DialogResult.OK Then
+            txtTargetFile.Text = ofdSelectFile.FileName
+        End If
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -93,9 +94,11 @@ Public Class frmMain
             My.Settings.Save()
             End
         End If
-        ' The whole file is re-read as Shift_JIS on every tick. The text is kept for the blink
-        ' timer, which only reads this cached copy.
-        txtMonitoringCheck = System.IO.File.ReadAllText(txtTargetFile.Text, System.Text.Encoding.GetEncoding("Shift_JIS"))
+        ' The whole file is re-read as Shift_JIS on every tick, shared with the process that writes
+        ' it. The text is kept for the blink timer, which only reads this cached copy.
+        Using reader As New System.IO.StreamReader(New System.IO.FileStream(txtTargetFile.Text, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite), System.Text.Encoding.GetEncoding("Shift_JIS"))
+            txtMonitoringCheck = reader.ReadToEnd()
+        End Using
 
         tsmiRed.Text = "赤: ( " & textcount(txtMonitoringCheck, "赤") & " )"
         tsmiYellow.Text = "黄: ( " & textcount(txtMonitoringCheck, "黄") & " )"

@@ -46,15 +46,16 @@ Public Class FrmMainTests
         Return condition()
     End Function
 
-    ' Runs the action, which shows a modal dialog, closes that dialog, and returns its title.
-    Private Shared Function CloseDialog(action As Action) As String
+    ' Runs the action, which shows a modal dialog, closes that dialog, or accepts it, and returns
+    ' its title.
+    Private Shared Function CloseDialog(action As Action, Optional accept As Boolean = False) As String
         Dim title As String = Nothing
         Using closer As New Timer With {.Interval = 200}
             AddHandler closer.Tick, Sub()
                                         For Each open As Form In Application.OpenForms
                                             If open.Modal Then
                                                 title = open.Text
-                                                open.Close()
+                                                If accept Then open.AcceptButton.PerformClick() Else open.Close()
                                                 Exit For
                                             End If
                                         Next
@@ -98,8 +99,11 @@ Public Class FrmMainTests
         Dim f = Start()
         f.txtTargetFile.Text = ""
         f.ofdSelectFile.FileName = LogFile
-        Assert.NotNull(CloseDialog(AddressOf f.Button1.PerformClick))
+        Assert.NotNull(CloseDialog(AddressOf f.Button1.PerformClick, accept:=True))
         Assert.Equal(LogFile, f.txtTargetFile.Text)
+        f.txtTargetFile.Text = "typed.log"
+        Assert.NotNull(CloseDialog(AddressOf f.Button1.PerformClick))
+        Assert.Equal("typed.log", f.txtTargetFile.Text)
     End Sub
 
     <Theory>
@@ -122,6 +126,19 @@ Public Class FrmMainTests
         My.Settings.Reload()
         Assert.Equal(other, My.Settings.TargetFile)
         Assert.Equal(2D, My.Settings.MonitoringInterval)
+    End Sub
+
+    <Fact>
+    Public Sub MonitoringRunsWhenTheIntervalWasSavedAsZero()
+        WriteLog("赤")
+        My.Settings.MonitoringInterval = 0
+        My.Settings.Save()
+        My.Settings.Reload()
+        Dim f = Start()
+        f.nudMonitoringInterval.DownButton()
+        f.btnSave.PerformClick()
+        Assert.Equal(1000, f.TimerMonitoringInterval.Interval)
+        Assert.True(Until(Function() f.tsmiRed.Text = "赤: ( 1 )"))
     End Sub
 
     <Fact>
