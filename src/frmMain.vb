@@ -112,10 +112,8 @@ Public Class frmMain
         ' Each colour word is one kanji with no regex metacharacters, so the match count equals
         ' the number of literal occurrences.
         Dim regex_obj As New System.Text.RegularExpressions.Regex(pattern, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-        Dim matches_obj As System.Text.RegularExpressions.MatchCollection
-        matches_obj = regex_obj.Matches(textcontents)
 
-        Return matches_obj.Count
+        Return regex_obj.Matches(textcontents).Count
     End Function
 
     Private Sub TimerIconLightBlink_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
